@@ -5,8 +5,8 @@ Public Class mainform
     Const PKCodeCheck As String = "PK001" ' Excel 을 읽을때 PK코드에 대해서 앞에서 5자리 가 이 값과 같지 않으면 경고 메시지
 
     ''' <summary>
-    ''' CheckStr and CheckBol keep their values between save clicks. A run that starts with the same
-    ''' code as the last row of the previous run reuses the old result without querying.
+    ''' CheckStr and CheckBol hold the last checked packing code and its answer; each save click
+    ''' starts them afresh.
     ''' </summary>
     Dim CheckBol As Boolean = False
     Dim CheckStr As String = String.Empty
@@ -247,6 +247,8 @@ Public Class mainform
 
     Private Sub btnop1_save_Click(sender As Object, e As EventArgs) Handles btnop1_save.Click
         ' Excel 파일 불러와서 DB에 저장
+        CheckStr = String.Empty
+        CheckBol = False
         For i = 0 To dgvop1_data.RowCount - 2
             Dim setCode As String = dgvop1_data.Rows(i).Cells(0).Value
             ' The check runs only when the packing code changes from the row before, and it runs

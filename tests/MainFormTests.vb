@@ -207,5 +207,9 @@ Public Class MainFormTests
         Assert.Equal({"PK0019403|A-1|1"}, Rows("PK0019403"))
         Assert.Empty(Rows("PK0019404"))
         Assert.NotEqual(Color.Green, Grid.Rows(1).DefaultCellStyle.BackColor)
+
+        ' A retry checks each code again, so the rows of PK0019403 are not inserted twice.
+        Assert.Empty(Click("btnop1_save"))
+        Assert.Equal({"PK0019404|A-1|1"}, Rows("PK0019404"))
     End Sub
 End Class
