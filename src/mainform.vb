@@ -63,7 +63,7 @@ Public Class mainform
 
     Private Sub btnop1_del1_Click(sender As Object, e As EventArgs) Handles btnop1_del1.Click
         ' dgv 선택한 행 찾기.
-        If dgvop1_data.SelectedRows.Count > 0 Then
+        If dgvop1_data.SelectedRows.Count > 0 AndAlso Not dgvop1_data.SelectedRows(0).IsNewRow Then
             Dim result As MsgBoxResult
             result = MsgBox("선택한 행을 삭제하시겠습니까?", vbCritical + vbQuestion + vbOKCancel)
             If result = vbOK Then
@@ -77,11 +77,11 @@ Public Class mainform
     Private Sub PKCode_RowDel()
         ' DataGridView에서 선택한 데이터 대해서 삭제
         Dim sql As String = "DELETE FROM telranorTesterDB.telranorPKCodeTbl " &
-                            "WHERE PKCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(0).Value.ToString()) & "' AND " &
-                            "ProdCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(1).Value.ToString()) & "'"
+                            "WHERE PKCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(0).Value) & "' AND " &
+                            "ProdCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(1).Value) & "'"
 
         If DBCommand(sql) Then ' DBCommand 함수를 이용해서 데이터 삭제.
-            dgvop1_data.Rows.RemoveAt(dgvop1_data.CurrentCell.RowIndex)
+            dgvop1_data.Rows.Remove(dgvop1_data.SelectedRows(0))
             MsgBox("데이터를 삭제하였습니다.", vbInformation + vbOKOnly)
         Else
             MsgBox("데이터를 삭제하지 못하였습니다.", vbCritical + vbOKOnly)
@@ -91,7 +91,7 @@ Public Class mainform
 
     Private Sub btnop1_del2_Click(sender As Object, e As EventArgs) Handles btnop1_del2.Click
         ' dgv 선택한 행 찾기.
-        If dgvop1_data.SelectedRows.Count > 0 Then
+        If dgvop1_data.SelectedRows.Count > 0 AndAlso Not dgvop1_data.SelectedRows(0).IsNewRow Then
             Dim result As MsgBoxResult
             result = MsgBox("해당 코드 번호를 전체 삭제하시겠습니까?", vbCritical + vbQuestion + vbOKCancel)
             If result = vbOK Then
@@ -107,7 +107,7 @@ Public Class mainform
 
     Private Sub PKCode_AllDel()
         Dim sql As String = "DELETE FROM telranorTesterDB.telranorPKCodeTbl " &
-                            "WHERE PKCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(0).Value.ToString()) & "'"
+                            "WHERE PKCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(0).Value) & "'"
 
         If DBCommand(sql) Then ' DBCommand 함수를 이용해서 데이터 삭제.
             ' The grid only ever holds rows of the one searched code, so it is cleared whole.

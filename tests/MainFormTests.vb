@@ -123,6 +123,14 @@ Public Class MainFormTests
 
         Assert.Equal({"PK0019201|B-1|1"}, Rows("PK0019201"))
         Assert.Equal({"PK0019201|B-1|1"}, GridRows())
+
+        ' A row typed into the grid without a packing code only leaves the grid.
+        Grid.Rows.Add(Nothing, "C-1", "1")
+        Grid.ClearSelection()
+        Grid.Rows(1).Selected = True
+        Assert.Equal({"선택한 행을 삭제하시겠습니까?", "데이터를 삭제하였습니다."},
+                     Click("btnop1_del1", DialogResult.OK, DialogResult.OK))
+        Assert.Equal({"PK0019201|B-1|1"}, GridRows())
     End Sub
 
     <Fact>
