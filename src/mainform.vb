@@ -110,8 +110,13 @@ Public Class mainform
                             "WHERE PKCode = '" & SqlText(dgvop1_data.SelectedRows(0).Cells(0).Value) & "'"
 
         If DBCommand(sql) Then ' DBCommand 함수를 이용해서 데이터 삭제.
-            ' The grid only ever holds rows of the one searched code, so it is cleared whole.
-            dgvop1_data.Rows.Clear()
+            ' Only that code's rows leave the grid; rows of other codes loaded from Excel stay.
+            Dim pkCode As String = dgvop1_data.SelectedRows(0).Cells(0).Value
+            For i = dgvop1_data.RowCount - 2 To 0 Step -1
+                If dgvop1_data.Rows(i).Cells(0).Value = pkCode Then
+                    dgvop1_data.Rows.RemoveAt(i)
+                End If
+            Next
             MsgBox("데이터를 삭제하였습니다.", vbInformation + vbOKOnly)
         Else
             MsgBox("데이터를 삭제하지 못하였습니다.", vbCritical + vbOKOnly)
