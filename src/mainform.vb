@@ -177,7 +177,6 @@ Public Class mainform
         If ofdExcel.ShowDialog() = DialogResult.OK Then
             Dim filePath = ofdExcel.FileName
             ExcelLoad(filePath)
-            MsgBox("불러오기 완료!", vbOKOnly + vbInformation)
         End If
     End Sub
 
@@ -219,6 +218,7 @@ Public Class mainform
                 Next
                 row += 1
             End While
+            MsgBox("불러오기 완료!", vbOKOnly + vbInformation)
         Catch ex As Exception
             MessageBox.Show("오류 발생: " & ex.Message)
         Finally ' Excel 정리(창 닫기 및 메모리 해제)

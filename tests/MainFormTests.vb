@@ -187,9 +187,7 @@ Public Class MainFormTests
     Public Sub ExcelLoadOfBrokenFileShowsError()
         Dim broken = Path.Combine(Path.GetTempPath(), "broken.xlsx")
         File.WriteAllText(broken, "not a workbook")
-        Dim texts = Click("btnop1_load", broken, DialogResult.OK, DialogResult.OK)
-        Assert.StartsWith("오류 발생: ", texts(0))
-        Assert.Equal("불러오기 완료!", texts(1))
+        Assert.StartsWith("오류 발생: ", Assert.Single(Click("btnop1_load", broken, DialogResult.OK)))
     End Sub
 
     <Fact>
