@@ -1,7 +1,7 @@
 Imports Microsoft.Office.Interop
 
 Public Class mainform
-    Const RowCount As Byte = 3 ' 행이 3개로 구성되어 있음.
+    Const ColumnCount As Byte = 3 ' 한 행이 3개의 열로 구성되어 있음.
     Const PKCodeCheck As String = "PK001" ' Excel 을 읽을때 PK코드에 대해서 앞에서 5자리 가 이 값과 같지 않으면 경고 메시지
 
     ''' <summary>
@@ -32,21 +32,21 @@ Public Class mainform
         Dim sql As String = "SELECT * " &
                             "FROM telranorTesterDB.telranorPKCodeTbl " &
                             "WHERE PKCode = '" & SqlText(searchtxt) & "'"
-        Dim queryRows As Byte = DBQueryReader(sql) ' sqlDataQuery 의 행 열 개수를 파악하는 함수
-        Dim queryCount As Byte = 0
+        Dim valueCount As Byte = DBQueryReader(sql) ' sqlDataQuery 의 행 열 개수를 파악하는 함수
+        Dim valueIndex As Byte = 0
 
-        If Not queryRows = 0 Then
+        If Not valueCount = 0 Then
             '검색어 존재시
-            Dim colCount As Byte = RowCount - 1
-            ' queryRows counts single values, three per record. For example, 6 values give 2
-            ' records, so rondCount is 1. As a Byte it holds at most 255 values, which is 85
+            Dim lastColumn As Byte = ColumnCount - 1
+            ' valueCount counts single values, three per record. For example, 6 values give 2
+            ' records, so lastRecord is 1. As a Byte it holds at most 255 values, which is 85
             ' records.
-            Dim rondCount As Byte = queryRows / 3 - 1
-            For n = 0 To rondCount
-                Dim RowValue(colCount) As String
-                For i = 0 To colCount
-                    RowValue(i) = sqlDataQuery(queryCount) ' DBQueryReader함수를 이용해서 sqlDataQuery 변수에 테이블 값이 들어있음.
-                    queryCount += 1
+            Dim lastRecord As Byte = valueCount / ColumnCount - 1
+            For n = 0 To lastRecord
+                Dim RowValue(lastColumn) As String
+                For i = 0 To lastColumn
+                    RowValue(i) = sqlDataQuery(valueIndex) ' DBQueryReader함수를 이용해서 sqlDataQuery 변수에 테이블 값이 들어있음.
+                    valueIndex += 1
                 Next
                 dgvop1_data.Rows.Add(RowValue)
             Next
