@@ -5,11 +5,11 @@ Public Class mainform
     Const PKCodeCheck As String = "PK001" ' Excel 을 읽을때 PK코드에 대해서 앞에서 5자리 가 이 값과 같지 않으면 경고 메시지
 
     ''' <summary>
-    ''' CheckStr and CheckBol hold the last checked packing code and its answer; each save click
-    ''' starts them afresh.
+    ''' CheckedCode and CheckedCodeIsNew hold the last checked packing code and whether it is not
+    ''' in the table yet; each save click starts them afresh.
     ''' </summary>
-    Dim CheckBol As Boolean = False
-    Dim CheckStr As String = String.Empty
+    Dim CheckedCodeIsNew As Boolean = False
+    Dim CheckedCode As String = String.Empty
 
 
     ' TextBox에 엔터입력 시 검색 버튼 클릭과 같은 작동.
@@ -252,22 +252,22 @@ Public Class mainform
 
     Private Sub btnop1_save_Click(sender As Object, e As EventArgs) Handles btnop1_save.Click
         ' Excel 파일 불러와서 DB에 저장
-        CheckStr = String.Empty
-        CheckBol = False
+        CheckedCode = String.Empty
+        CheckedCodeIsNew = False
         For i = 0 To dgvop1_data.RowCount - 2
             Dim setCode As String = dgvop1_data.Rows(i).Cells(0).Value
             ' The check runs only when the packing code changes from the row before, and it runs
             ' before that code's first insert. Later rows of the same code therefore reuse the
             ' first answer, so the whole group is saved even though the code exists by then.
-            If setCode <> CheckStr Then
-                CheckStr = setCode
+            If setCode <> CheckedCode Then
+                CheckedCode = setCode
                 If Me.PKCodeCompare(setCode) Then
-                    CheckBol = True
+                    CheckedCodeIsNew = True
                 Else
-                    CheckBol = False
+                    CheckedCodeIsNew = False
                 End If
             End If
-            If CheckBol = True Then
+            If CheckedCodeIsNew = True Then
                 Dim checkExit As Boolean = PKCode_ExcelSave(i)
                 If checkExit Then
                     ' The first failed insert ends the run. That row and all rows after it keep
