@@ -21,8 +21,7 @@ Public Class mainform
     ' 검색 버튼
     Private Sub btnop1_search_Click(sender As Object, e As EventArgs) Handles btnop1_search.Click
         'PK 코드 검색 버튼 클릭시 일어나는 이벤트 함수
-        Dim keyword1 As String = UCase(txbop1_pk.Text) ' PK 코드 검색은 항상 대문자로 입력해야하므로 Ucase를 취해준다.
-        PKCode_Search(keyword1) ' PK 코드 함수 실행.
+        PKCode_Search(UCase(txbop1_pk.Text)) ' PK 코드 검색은 항상 대문자로 입력해야하므로 Ucase를 취해준다.
     End Sub
 
     Private Sub PKCode_Search(ByVal searchtxt As String)
@@ -175,8 +174,7 @@ Public Class mainform
         ofdExcel.Multiselect = False ' 여러 파일 선택 허용 여부
 
         If ofdExcel.ShowDialog() = DialogResult.OK Then
-            Dim filePath = ofdExcel.FileName
-            ExcelLoad(filePath)
+            ExcelLoad(ofdExcel.FileName)
         End If
     End Sub
 
@@ -197,14 +195,14 @@ Public Class mainform
             Dim row As Integer = 3
 
             While worksheet.Range("D" & row).Value IsNot Nothing
-                Dim pcode As String = (worksheet.Range("D" & row).Value).ToString()
+                Dim pcode As String = worksheet.Range("D" & row).Value.ToString()
                 ' Product groups start at column 7 and take three columns each: the product code
                 ' at col and the quantity at col + 2. At most 8 groups are read, up to column 28,
                 ' and reading stops at the first empty product cell.
                 Dim col As Byte = 7
                 Dim rowData(2) As Object
                 For i = 0 To 7
-                    If worksheet.Cells(row, col).Value IsNot Nothing = True Then
+                    If worksheet.Cells(row, col).Value IsNot Nothing Then
                         rowData(0) = pcode.Replace(" ", "").Replace(vbTab, "")
                         rowData(1) = worksheet.Cells(row, col).Value.ToString().Replace(" ", "").Replace(vbTab, "")
                         ' An empty quantity cell makes Value Nothing, so ToString throws. The
@@ -267,9 +265,8 @@ Public Class mainform
                     CheckedCodeIsNew = False
                 End If
             End If
-            If CheckedCodeIsNew = True Then
-                Dim checkExit As Boolean = PKCode_ExcelSave(i)
-                If checkExit Then
+            If CheckedCodeIsNew Then
+                If PKCode_ExcelSave(i) Then
                     ' The first failed insert ends the run. That row and all rows after it keep
                     ' their colour, and rows saved before it stay in the table.
                     Exit Sub
@@ -297,10 +294,8 @@ Public Class mainform
     Private Function PKCodeCompare(ByVal setCode As String) As Boolean
         Dim sql As String = "SELECT 1 FROM telranorTesterDB.telranorPKCodeTbl " &
                                 "WHERE PKCode = '" & SqlText(setCode) & "' LIMIT 1"
-        Dim ckCode As String = DBQueryScalar(sql)
-
         ' True means the code is not in the table yet and may be saved.
-        If String.IsNullOrWhiteSpace(ckCode) Then
+        If String.IsNullOrWhiteSpace(DBQueryScalar(sql)) Then
             Return True
         Else
             Return False
